@@ -141,6 +141,16 @@ Namespace ECanFD
     End Structure
 
     ''' <summary>
+    ''' INIT_CONFIG结构体
+    ''' </summary>
+    Public Structure INIT_CONFIG
+        Public NominalBitRateSelect As BAUD_RATE                                      '标称波特率
+        Public DataBitRateSelect As DATA_RATE                                         '数据波特率
+        Public CanReceMode As RECEIVE_MODE                                            '接收模式
+        Public CanSendMode As SEND_MODE                                               '发送模式
+    End Structure
+
+    ''' <summary>
     ''' BAUD_RATE枚举：1M,800K,500K,400K,250K,200K,125K,100K,80K,62500,50K,40K,25K,20K,10K,5K;
     ''' </summary>
     Public Enum BAUD_RATE As Integer
