@@ -1,4 +1,4 @@
-' The tests share the stand-in's one adapter, so they stay in this one class, which xunit runs in order.
+' The tests share the stand-in's one adapter, so they stay in this one class, whose tests xunit runs one at a time.
 Public Class WindowTests
     Implements IDisposable
 
