@@ -62,34 +62,72 @@ Namespace ECanFD
     ''' <summary>
     ''' CANFD_ECR_TYPE结构体
     ''' </summary>
-    <StructLayout(LayoutKind.Explicit, Size:=16)> _
+    <StructLayout(LayoutKind.Explicit, Size:=4)> _
     Public Structure CANFD_ECR_TYPE
         ' 第0字节
-        <FieldOffset(0)> Public TEC As UInt32        ' 无符号整数,8bit,发送错误计数器. TEC<255,不包含255
-        <FieldOffset(8)> Public REC As UInt32       ' 无符号整数,7bit,接收错误计数器. REC<127,不包含127
-        <FieldOffset(15)> Public RP As UInt32       ' 无符号整数,1bit,错误被动状态. 0-REC<128 1-REC>=128. 与ERR_WARN比较，增减方向相反．
-        <FieldOffset(16)> Public CEL As UInt32      ' 无符号整数,8bit,CAN报文长度错误的计数
-        <FieldOffset(24)> Public reserved As UInt32 ' 无符号整数,8bit,预留.
+        <FieldOffset(0)> Public Value As UInt32      ' 寄存器的32bit,下面各字段是从第0位起的位段
+        Public Function TEC() As UInt32              ' 无符号整数,8bit,发送错误计数器. TEC<255,不包含255
+            Return Value And &HFFUI
+        End Function
+        Public Function REC() As UInt32             ' 无符号整数,7bit,接收错误计数器. REC<127,不包含127
+            Return (Value >> 8) And &H7FUI
+        End Function
+        Public Function RP() As UInt32              ' 无符号整数,1bit,错误被动状态. 0-REC<128 1-REC>=128. 与ERR_WARN比较，增减方向相反．
+            Return (Value >> 15) And &H1UI
+        End Function
+        Public Function CEL() As UInt32             ' 无符号整数,8bit,CAN报文长度错误的计数
+            Return (Value >> 16) And &HFFUI
+        End Function
+        Public Function reserved() As UInt32        ' 无符号整数,8bit,预留.
+            Return (Value >> 24) And &HFFUI
+        End Function
     End Structure
 
     ''' <summary>
     ''' CANFD_PSR_TYPE结构体
     ''' </summary>
-    <StructLayout(LayoutKind.Explicit, Size:=16)> _
+    <StructLayout(LayoutKind.Explicit, Size:=4)> _
     Public Structure CANFD_PSR_TYPE
-        <FieldOffset(0)> Public LEC As UInt32        ' 无符号整形, 3bit, 标称波特率下的上一个错误类型，LEC CD=110h , LEC NM=07h
-        <FieldOffset(3)> Public ACT As UInt32        ' 无符号整形, 2bit, 节点所处状态
-        <FieldOffset(5)> Public EP As UInt32         ' 无符号整形, 1bit, 错误被动状态
-        <FieldOffset(6)> Public EW As UInt32         ' 无符号整形, 1bit, 警告状态
-        <FieldOffset(7)> Public BO As UInt32         ' 无符号整形, 1bit, 总线关闭
-        <FieldOffset(8)> Public DLEC As UInt32       ' 无符号整形, 3bit, 数据阶段的上一个错误类型
-        <FieldOffset(11)> Public RESI As UInt32      ' 无符号整形, 1bit, 接收到的ESI比特
-        <FieldOffset(12)> Public RBRS As UInt32      ' 无符号整形, 1bit, 接收到的BRS比特
-        <FieldOffset(13)> Public RFDF As UInt32      ' 无符号整形, 1bit, 用于接收的有效FD帧，指示下一次传输FDF
-        <FieldOffset(14)> Public PXE As UInt32       ' 无符号整形, 1bit, 选择的协议异常事件
-        <FieldOffset(15)> Public reserved As UInt32  ' 无符号整形, 1bit, 用于与未来的扩展兼容,应该尝试对其处理
-        <FieldOffset(16)> Public TDCV As UInt32      ' 无符号整形, 7bit, 发射延迟补偿值
-        <FieldOffset(23)> Public reserved2 As UInt32 ' 无符号整形, 1bit, 用于与未来的扩展兼容
+        <FieldOffset(0)> Public Value As UInt32      ' 寄存器的32bit,下面各字段是从第0位起的位段
+        Public Function LEC() As UInt32              ' 无符号整形, 3bit, 标称波特率下的上一个错误类型，LEC CD=110h , LEC NM=07h
+            Return Value And &H7UI
+        End Function
+        Public Function ACT() As UInt32              ' 无符号整形, 2bit, 节点所处状态
+            Return (Value >> 3) And &H3UI
+        End Function
+        Public Function EP() As UInt32               ' 无符号整形, 1bit, 错误被动状态
+            Return (Value >> 5) And &H1UI
+        End Function
+        Public Function EW() As UInt32               ' 无符号整形, 1bit, 警告状态
+            Return (Value >> 6) And &H1UI
+        End Function
+        Public Function BO() As UInt32               ' 无符号整形, 1bit, 总线关闭
+            Return (Value >> 7) And &H1UI
+        End Function
+        Public Function DLEC() As UInt32             ' 无符号整形, 3bit, 数据阶段的上一个错误类型
+            Return (Value >> 8) And &H7UI
+        End Function
+        Public Function RESI() As UInt32             ' 无符号整形, 1bit, 接收到的ESI比特
+            Return (Value >> 11) And &H1UI
+        End Function
+        Public Function RBRS() As UInt32             ' 无符号整形, 1bit, 接收到的BRS比特
+            Return (Value >> 12) And &H1UI
+        End Function
+        Public Function RFDF() As UInt32             ' 无符号整形, 1bit, 用于接收的有效FD帧，指示下一次传输FDF
+            Return (Value >> 13) And &H1UI
+        End Function
+        Public Function PXE() As UInt32              ' 无符号整形, 1bit, 选择的协议异常事件
+            Return (Value >> 14) And &H1UI
+        End Function
+        Public Function reserved() As UInt32         ' 无符号整形, 1bit, 用于与未来的扩展兼容,应该尝试对其处理
+            Return (Value >> 15) And &H1UI
+        End Function
+        Public Function TDCV() As UInt32             ' 无符号整形, 7bit, 发射延迟补偿值
+            Return (Value >> 16) And &H7FUI
+        End Function
+        Public Function reserved2() As UInt32        ' 无符号整形, 1bit, 用于与未来的扩展兼容
+            Return (Value >> 23) And &H1UI
+        End Function
     End Structure
 
     ''' <summary>
