@@ -16,7 +16,8 @@ Partial Public Class test
     ' 输出参数：初始化成功与否的信息
     '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
     Private Sub btnInit_Click(sender As System.Object, e As System.EventArgs) Handles btnInit.Click
-        FD_Index = Val(CB_CANindex.Text)
+        ' The index is read only while closed, so the close goes to the device that was opened.
+        If Not m_Usbcan Then FD_Index = Val(CB_CANindex.Text)
         readcnt = 0
         If Not m_Usbcan Then
             ' A return value of 0 is treated as success.
@@ -44,8 +45,10 @@ Partial Public Class test
             m_CanConfig(0).CanReceMode = 3 'IgnoreMyself = 0x03,         /*接收纯正报文*/
             m_CanConfig(0).CanSendMode = 1
 
-            InitCANFD(6, FD_Index, 0, m_CanConfig)
-            StartCANFD(6, FD_Index, 0)
+            If InitCANFD(6, FD_Index, 0, m_CanConfig) <> 0 OrElse StartCANFD(6, FD_Index, 0) <> 0 Then
+                MsgBox("设备初始化错误!")
+                Exit Sub
+            End If
             ' ReadMessages does nothing until this flag is True.
             gCanFD_Connect = True
             IncludeTextMessage("Start can1 Success")
@@ -54,6 +57,7 @@ Partial Public Class test
             StopCANFD(6, FD_Index, 0)
             CloseDeviceFD(6, FD_Index)
             m_Usbcan = False
+            gCanFD_Connect = False
             btnInit.Text = "打开设备"
 
         End If
@@ -188,8 +192,8 @@ Partial Public Class test
         Dim tempStr() As String
 
 
-        ' The index is read again here, so the send goes to the index shown now.
-        FD_Index = Val(CB_CANindex.Text)
+        ' While the device is open, the send goes to the index it was opened on.
+        If Not m_Usbcan Then FD_Index = Val(CB_CANindex.Text)
         canfdtype = &H0
         brstype = &H0
         ext_idtype = &H0
@@ -217,12 +221,18 @@ Partial Public Class test
             datalen = 0
         Else
             ' Tokens are split on single spaces and parsed as hex. For example, "00 1A FF"
-            ' gives 3 bytes. A token that is not hex throws.
+            ' gives 3 bytes. A token that is not one hex byte, or more than 65 tokens, shows a
+            ' message box and sends nothing.
             tempStr = txtSendDat_s.Text.ToUpper().Trim(" ").Split(" ")
-            For i As Integer = 0 To tempStr.Length - 1
-                m_FDsend(0).Data(i) = Convert.ToUInt32(tempStr(i), 16)
-                datalen = datalen + 1
-            Next
+            Try
+                For i As Integer = 0 To tempStr.Length - 1
+                    m_FDsend(0).Data(i) = Convert.ToUInt32(tempStr(i), 16)
+                    datalen = datalen + 1
+                Next
+            Catch ex As Exception
+                MsgBox("数据格式错误!")
+                Exit Sub
+            End Try
         End If
         ' The token count must equal the chosen length. The default text has 8 tokens, which
         ' matches the default "8".
@@ -232,8 +242,14 @@ Partial Public Class test
         End If
 
 
-        ' The ID is parsed as hex, so "123" becomes &H123.
-        m_FDsend(0).ID = Convert.ToUInt32(txtSendID_s.Text, 16)
+        ' The ID is parsed as hex, so "123" becomes &H123. An ID that is not hex shows a message
+        ' box and sends nothing.
+        Try
+            m_FDsend(0).ID = Convert.ToUInt32(txtSendID_s.Text, 16)
+        Catch ex As Exception
+            MsgBox("ID格式错误!")
+            Exit Sub
+        End Try
         m_FDsend(0).DataLen = datalen
 
 

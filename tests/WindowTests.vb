@@ -61,6 +61,7 @@ Public Class WindowTests
         Assert.Equal("关闭设备", btnInit.Text)
         btnInit.PerformClick()
         Assert.Equal("打开设备", btnInit.Text)
+        Assert.False(form.gCanFD_Connect)
         btnInit.PerformClick()
         Assert.Equal("Open Success", Lines("lbxInfo")(2))
     End Sub
@@ -97,6 +98,10 @@ Public Class WindowTests
         Ctl(Of TextBox)("txtSendDat_s").Text = "11 22"
         Ctl(Of Button)("btnWrite").PerformClick()
         Assert.Equal(2, boxes)
+        Send("1", "11 XY", "2")
+        Assert.Equal(3, boxes)
+        Send("", "11 22", "2")
+        Assert.Equal(4, boxes)
         ReadMessages()
         Assert.Equal(2, Lines("lbxInfo").Length)
         Assert.Empty(Lines("lbxRec"))
