@@ -16,10 +16,10 @@ Partial Public Class test
     ' 输出参数：初始化成功与否的信息
     '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
     Private Sub btnInit_Click(sender As System.Object, e As System.EventArgs) Handles btnInit.Click
-        ' The index is read only while closed, so the close goes to the device that was opened.
-        If Not m_Usbcan Then FD_Index = Val(CB_CANindex.Text)
         readcnt = 0
         If Not m_Usbcan Then
+            ' The index is read only on open, so the close goes to the device that was opened.
+            FD_Index = Val(CB_CANindex.Text)
             ' A return value of 0 is treated as success.
             If OpenDeviceFD(6, FD_Index) = 0 Then
                 IncludeTextMessage("Open Success")
