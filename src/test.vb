@@ -42,8 +42,8 @@ Partial Public Class test
             ' items changes the rate that is requested.
             m_CanConfig(0).NominalBitRateSelect = cmbBaute.SelectedIndex
             m_CanConfig(0).DataBitRateSelect = cmbBauteData.SelectedIndex
-            m_CanConfig(0).CanReceMode = 3 'IgnoreMyself = 0x03,         /*接收纯正报文*/
-            m_CanConfig(0).CanSendMode = 1
+            m_CanConfig(0).CanReceMode = RECEIVE_MODE.GLOBAL_STANDARD_AND_EXTENDED_RECEIVE 'IgnoreMyself = 0x03,         /*接收纯正报文*/
+            m_CanConfig(0).CanSendMode = SEND_MODE.PASSIVE_SEND
 
             If InitCANFD(6, FD_Index, 0, m_CanConfig) <> 0 OrElse StartCANFD(6, FD_Index, 0) <> 0 Then
                 MsgBox("设备初始化错误!")
