@@ -85,8 +85,6 @@ Partial Public Class test
     Private Sub ReadMessages()
         Dim i As Integer
         Dim Result As UInt32
-        Dim ChannelBuf As Overlapped = New Overlapped()
-        Dim numBytesRead As Integer = 0
         Dim loopcnt As Long = 0
 
         If gCanFD_Connect = True Then
