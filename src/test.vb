@@ -90,46 +90,46 @@ Partial Public Class test
         If gCanFD_Connect = True Then
 
             Dim perRecvCnt As UInt32 = 100
-            Dim prt As IntPtr
+            Dim recvBuf As IntPtr
             ' Room for 100 CANFD_OBJ records is allocated on every tick and freed after the
             ' loop, while each call asks for at most 10.
-            prt = Marshal.AllocHGlobal(Marshal.SizeOf(GetType(CANFD_OBJ)) * CInt(perRecvCnt))
+            recvBuf = Marshal.AllocHGlobal(Marshal.SizeOf(GetType(CANFD_OBJ)) * CInt(perRecvCnt))
             Do
                 ' Result is set to 10 before each call and read afterwards as the number of
                 ' frames received, so it must be reset every pass.
                 Result = 10
-                ReceiveFD(6, FD_Index, 0, prt, Result)
+                ReceiveFD(6, FD_Index, 0, recvBuf, Result)
 
                 If Result > 0 Then
                     For i = 0 To Result - 1
                         ' This counter runs across ticks and is reset only when the device is
                         ' opened.
                         readcnt += 1
-                        Dim ptr As CANFD_OBJ
+                        Dim recvObj As CANFD_OBJ
                         ' Record i starts i record sizes past the buffer start. For example,
                         ' with 3 records the last one is at 2 * SizeOf(CANFD_OBJ).
-                        ptr = CType(Marshal.PtrToStructure(prt + i * Marshal.SizeOf(GetType(CANFD_OBJ)), GetType(CANFD_OBJ)), CANFD_OBJ)
+                        recvObj = CType(Marshal.PtrToStructure(recvBuf + i * Marshal.SizeOf(GetType(CANFD_OBJ)), GetType(CANFD_OBJ)), CANFD_OBJ)
 
                         Dim text As String
                         Dim tmp As String
 
                         text = "Rec: "
                         text += readcnt.ToString
-                        tmp = "  ID:" + String.Format("{0:X8}h", ptr.ID)
+                        tmp = "  ID:" + String.Format("{0:X8}h", recvObj.ID)
                         text += tmp
                         text += " Format:"
                         ' CanORCanfdType is read as bit flags: bit 0 is FD, bit 2 is RTR and
                         ' bit 3 is BRS. For example, 9 shows as "FD.BRS" and 4 shows as "RTR".
-                        If ptr.CanORCanfdType Mod 2 > 0 Then
+                        If recvObj.CanORCanfdType Mod 2 > 0 Then
                             text += "FD"
-                            If (ptr.CanORCanfdType \ 4) Mod 2 > 0 Then
+                            If (recvObj.CanORCanfdType \ 4) Mod 2 > 0 Then
                                 text += ".RTR"
                             End If
-                            If (ptr.CanORCanfdType \ 8) Mod 2 > 0 Then
+                            If (recvObj.CanORCanfdType \ 8) Mod 2 > 0 Then
                                 text += ".BRS"
                             End If
                         Else
-                            If (ptr.CanORCanfdType \ 4) Mod 2 > 0 Then
+                            If (recvObj.CanORCanfdType \ 4) Mod 2 > 0 Then
                                 text += "RTR"
                             Else
                                 text += "DATA"
@@ -137,8 +137,8 @@ Partial Public Class test
                         End If
                         text += tmp
                         text += " Data:"
-                        For r As Integer = 0 To ptr.DataLen - 1
-                            tmp = String.Format("{0:X2}h", ptr.Data(r))
+                        For r As Integer = 0 To recvObj.DataLen - 1
+                            tmp = String.Format("{0:X2}h", recvObj.Data(r))
                             text += tmp
                         Next
                         lbxRec.Items.Add(text)
@@ -160,7 +160,7 @@ Partial Public Class test
                     Exit Do
                 End If
             Loop
-            Marshal.FreeHGlobal(prt)
+            Marshal.FreeHGlobal(recvBuf)
 
         End If
     End Sub
